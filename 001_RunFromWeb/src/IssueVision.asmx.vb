@@ -3,6 +3,7 @@ Imports System.Web.Services.Protocols
 Imports System.ComponentModel
 Imports System.Data.SqlClient
 
+<WebService(Namespace:="http://tempuri.org/DevDays2004_RunFromWeb/IssueVisionService")> _
 Public Class IssueVisionService
     Inherits System.Web.Services.WebService
 
@@ -25,14 +26,14 @@ Public Class IssueVisionService
     'It can be modified using the Web Services Designer.  
     'Do not modify it using the code editor.
     Private Sub InitializeComponent()
+        Dim configurationAppSettings As System.Configuration.AppSettingsReader = New System.Configuration.AppSettingsReader
         Me.SqlConnection1 = New System.Data.SqlClient.SqlConnection
         Me.SqlDataAdapter1 = New System.Data.SqlClient.SqlDataAdapter
         Me.SqlSelectCommand1 = New System.Data.SqlClient.SqlCommand
         '
         'SqlConnection1
         '
-        Me.SqlConnection1.ConnectionString = "workstation id=""devhost.example"";packet size=4096;integrated security=SSPI;data source=""" & _
-            "devhost.example"";persist security info=False;initial catalog=IssueVision"
+        Me.SqlConnection1.ConnectionString = CType(configurationAppSettings.GetValue("SqlConnection1.ConnectionString", GetType(System.String)), String)
         '
         'SqlDataAdapter1
         '
@@ -60,6 +61,7 @@ Public Class IssueVisionService
         MyBase.Dispose(disposing)
     End Sub
 
+    <WebMethod()> _
     Public Function GetIssueList() As DataSet
         ' Every call sends the same fixed value, so each client gets the same set of issues
         ' whatever it last saw.
