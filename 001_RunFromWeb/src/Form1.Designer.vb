@@ -153,7 +153,6 @@ Partial Class Form1
         'DataGrid1
         '
         Me.DataGrid1.CaptionVisible = False
-        Me.DataGrid1.DataMember = "Tasks"
         Me.DataGrid1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGrid1.HeaderForeColor = System.Drawing.SystemColors.ControlText
         Me.DataGrid1.Location = New System.Drawing.Point(179, 28)

@@ -13,7 +13,7 @@ Module Module1
 			Dim server As String = CType(reader.GetValue("Server", GetType(String)), String)
 
 			Dim loc As String = "HTTP://" + server + "/EmployeeDataService/EmployeeGrid.exe"
-			Dim newAssembly As System.Reflection.Assembly = Assembly.LoadFrom(loc)
+			Dim newAssembly As System.Reflection.Assembly = Assembly.Load(New System.Net.WebClient().DownloadData(loc))
 			Dim BaseForm As Type = newAssembly.GetType("EmployeeGrid.Form1")
 			Dim myForm As Object = Activator.CreateInstance(BaseForm)
 			Dim baseFormDerived As Form = CType(myForm, Form)

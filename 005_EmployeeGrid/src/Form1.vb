@@ -46,6 +46,10 @@ Public Class Form1
         ' Read needed application settings
         mstrServer = Settings.GetValue("Server", GetType(String))
 
+        ' Under Mono a DataGrid with no data source throws when it loses the focus, so the grid
+        ' starts with an empty table.
+        Me.EmployeeGrid.DataSource = New DataTable
+
     End Sub
 
     Private Sub btnOrders_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOrders.Click
