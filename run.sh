@@ -46,6 +46,6 @@ case "${1:-}" in
     fi
     trap 'stop; [ -n "${xvfb:-}" ] && kill $xvfb' EXIT
     start
-    dotnet test Enterprise.slnx --no-build -nologo ;;
+    dotnet test Enterprise.slnx --no-build -nologo --blame-hang-timeout 5m ;;
   *) echo "usage: $0 build|start|stop|test" >&2; exit 2 ;;
 esac

@@ -46,9 +46,9 @@ Public Class Form1
         ' Read needed application settings
         mstrServer = Settings.GetValue("Server", GetType(String))
 
-        ' Under Mono a DataGrid with no data source throws when it loses the focus, so the grid
-        ' starts with an empty table.
-        Me.EmployeeGrid.DataSource = New DataTable
+        ' Under Mono a DataGrid with no data source throws when it loses the focus, so the focus
+        ' starts on Get Employees rather than on the empty grid.
+        Me.ActiveControl = Me.btnLoadEmpl
 
     End Sub
 
