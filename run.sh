@@ -8,7 +8,6 @@ set -eu
 cd "$(dirname "$0")"
 root=$PWD
 state=/tmp/enterprise
-export MONO_IOMAP=all
 
 build() { dotnet build Enterprise.slnx -nologo -v q; }
 
