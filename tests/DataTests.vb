@@ -1,20 +1,16 @@
 ' The data calls in-process, against the running SQL Server stand-in.
 Public Class DataTests
 
-    Private Shared Function Column(ByVal ds As DataSet, ByVal name As String) As String()
-        Return ds.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(name))).ToArray()
-    End Function
-
     <Fact> Public Sub GetOrdersTakesOneEmployeeAllOfThemOrNone()
         Dim service As New EmployeeDataService.Employee
-        Assert.Equal(New String() {"102"}, Column(service.GetOrders("2"), "OrderID"))
+        Assert.Equal(New String() {"102"}, Column(service.GetOrders("2").Tables(0), "OrderID"))
         Dim all As DataSet = service.GetOrders("-1")
-        Assert.Equal(New String() {"1", "1", "2", "1"}, Column(all, "EmployeeID"))
+        Assert.Equal(New String() {"1", "1", "2", "1"}, Column(all.Tables(0), "EmployeeID"))
         Assert.Equal(0, service.GetOrders("two").Tables.Count)
     End Sub
 
     <Fact> Public Sub GetIssueListLeavesOutIssuesUnchangedSince2000()
-        Dim issues As DataSet = New CodeDownloadWeb.IssueVisionService().GetIssueList()
+        Dim issues As DataTable = New CodeDownloadWeb.IssueVisionService().GetIssueList().Tables("Issues")
         Assert.Equal(New String() {"1", "2", "3", "4"}, Column(issues, "IssueID"))
         Assert.Equal("Peter Kamau", Column(issues, "DisplayName")(2))
         Assert.Equal("Feature Request", Column(issues, "IssueType")(1))

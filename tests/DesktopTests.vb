@@ -89,10 +89,15 @@ Public Class DesktopTests
         form.Close()
     End Sub
 
-    <Fact> Public Sub EmployeeGridGetsTheEmployeesAndCloses()
+    Private Shared Function ShowEmployeeGrid() As EmployeeGrid.Form1
         ReadTestsConfig()
         Dim form As New EmployeeGrid.Form1
         form.Show()
+        Return form
+    End Function
+
+    <Fact> Public Sub EmployeeGridGetsTheEmployeesAndCloses()
+        Dim form As EmployeeGrid.Form1 = ShowEmployeeGrid()
         Find(Of Button)(form, "btnLoadEmpl").PerformClick()
         Assert.Equal(New String() {"Hallett", "Okonjo", "Varga"}, Column(Find(Of DataGrid)(form, "EmployeeGrid"), "LastName"))
         Find(Of Button)(form, "cmdClose").PerformClick()
@@ -112,9 +117,7 @@ Public Class DesktopTests
     End Function
 
     <Fact> Public Sub EmployeeGridOpensTheSelectedEmployeesOrders()
-        ReadTestsConfig()
-        Dim form As New EmployeeGrid.Form1
-        form.Show()
+        Dim form As EmployeeGrid.Form1 = ShowEmployeeGrid()
         Dim grid As DataGrid = Find(Of DataGrid)(form, "EmployeeGrid")
         Dim button As Button = Find(Of Button)(form, "btnOrders")
         Assert.Null(OrdersShownBy(AddressOf button.PerformClick))
@@ -126,9 +129,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact> Public Sub EmployeeGridRelatesTheEmployeesToTheirOrders()
-        ReadTestsConfig()
-        Dim form As New EmployeeGrid.Form1
-        form.Show()
+        Dim form As EmployeeGrid.Form1 = ShowEmployeeGrid()
         Find(Of Button)(form, "btnEmpOrds").PerformClick()
         Dim employees As DataTable = CType(Find(Of DataGrid)(form, "EmployeeGrid").DataSource, DataTable)
         Assert.Equal(New Integer() {3, 1, 0}, employees.Rows.Cast(Of DataRow)().Select(Function(r) r.GetChildRows("Employee_OrderDetails").Length).ToArray())

@@ -40,8 +40,12 @@ Module UI
         target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).Invoke(target, New Object() {e})
     End Sub
 
+    Function Column(ByVal table As DataTable, ByVal name As String) As String()
+        Return table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(name))).ToArray()
+    End Function
+
     Function Column(ByVal grid As DataGrid, ByVal name As String) As String()
-        Return CType(grid.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(name))).ToArray()
+        Return Column(CType(grid.DataSource, DataTable), name)
     End Function
 
 End Module
