@@ -61,11 +61,17 @@ Public Class DesktopTests
         Assert.True(grid.IsDisposed)
     End Sub
 
-    <Fact> Public Sub OrderGridShowsWebForm1sEmployeeAndRefreshes()
-        Dim page As New WebForm1Session
+    ' OrderGrid's window, opened while page shows WebForm1's first employee.
+    Private Shared Function ShowOrderGrid(ByVal page As WebForm1Session) As OrderGrid.Form1
         page.Browse()
         Dim form As New OrderGrid.Form1
         form.Show()
+        Return form
+    End Function
+
+    <Fact> Public Sub OrderGridShowsWebForm1sEmployeeAndRefreshes()
+        Dim page As New WebForm1Session
+        Dim form As OrderGrid.Form1 = ShowOrderGrid(page)
         Dim grid As DataGrid = Find(Of DataGrid)(form, "gridOrders")
         Assert.Equal(New String() {"101", "101", "103"}, Column(grid, "OrderID"))
         page.Browse("cmdNext=Next")
@@ -76,9 +82,7 @@ Public Class DesktopTests
 
     <Fact> Public Sub OrderGridReloadsOnActivationOnlyWhenTheEmployeeChanged()
         Dim page As New WebForm1Session
-        page.Browse()
-        Dim form As New OrderGrid.Form1
-        form.Show()
+        Dim form As OrderGrid.Form1 = ShowOrderGrid(page)
         Dim grid As DataGrid = Find(Of DataGrid)(form, "gridOrders")
         Dim shown As Object = grid.DataSource
         Raise(form, "OnActivated", EventArgs.Empty)
