@@ -2,11 +2,12 @@
 Public Class DataTests
 
     <Fact> Public Sub GetOrdersTakesOneEmployeeAllOfThemOrNone()
+        ReadTestsConfig()
         Dim service As New EmployeeDataService.Employee
         Assert.Equal(New String() {"102"}, Column(service.GetOrders("2").Tables(0), "OrderID"))
         Dim all As DataSet = service.GetOrders("-1")
         Assert.Equal(New String() {"1", "1", "2", "1"}, Column(all.Tables(0), "EmployeeID"))
-        Assert.Equal(0, service.GetOrders("two").Tables.Count)
+        Assert.Throws(Of InvalidCastException)(Function() service.GetOrders("two"))
     End Sub
 
     <Fact> Public Sub GetIssueListLeavesOutIssuesUnchangedSince2000()

@@ -25,7 +25,8 @@ Module UI
 
     ' Mono's System.Web, once a SOAP call has loaded it in this process, has ConfigurationManager read
     ' web configuration, which from the tests' AppDomain (no entry assembly, unlike a program) does
-    ' not reach Tests.dll.config. Forms that read the Server setting get the client system back.
+    ' not reach Tests.dll.config. Forms that read the Server setting, and the in-process Employee service that
+    ' reads its connection string, get the client system back.
     Sub ReadTestsConfig()
         Dim client As Object = Activator.CreateInstance(GetType(Configuration.ConfigurationManager).Assembly.GetType("System.Configuration.ClientConfigurationSystem"), True)
         GetType(Configuration.ConfigurationManager).GetMethod("ChangeConfigurationSystem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, New Object() {client})

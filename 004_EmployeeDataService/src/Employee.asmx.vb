@@ -42,7 +42,8 @@ Public Class Employee
 
 #End Region
 
-    Private Const SQL_CONNECTION_STRING As String = "Server=localhost;DataBase=northwind;User id=sa;pwd=<password>"
+    ' The login and its rights are the deployment's: the SQL_CONNECTION_STRING setting of web.config.
+    Private ReadOnly SQL_CONNECTION_STRING As String = CType(New System.Configuration.AppSettingsReader().GetValue("SQL_CONNECTION_STRING", GetType(String)), String)
     <WebMethod()> Public Function GetEmployees() As DataSet
         Dim objDSEmployees As New DataSet
         Dim sqlConnection1 As New SqlClient.SqlConnection(SQL_CONNECTION_STRING)
@@ -52,6 +53,7 @@ Public Class Employee
             sqlDataAdapter = New SqlClient.SqlDataAdapter(SelectCMD)
             sqlDataAdapter.Fill(objDSEmployees, "Employees")
         Catch objException As Exception
+            Throw
         Finally
             If sqlConnection1.State = ConnectionState.Open Then
                 sqlConnection1.Close()
@@ -62,8 +64,8 @@ Public Class Employee
     End Function
 
     ''' <summary>
-    ''' The id is text converted to Double on comparison; a non-numeric value throws inside Try, so
-    ''' an empty DataSet with no tables is returned.
+    ''' The id is text converted to Double on comparison; a non-numeric value throws, and the error
+    ''' reaches the caller as any other failure does.
     ''' </summary>
     <WebMethod()> Public Function GetOrders(ByVal strEmpID As String) As DataSet
         Dim objDSEmployees As New DataSet
@@ -90,6 +92,7 @@ Public Class Employee
             sqlDataAdapter = New SqlClient.SqlDataAdapter(SelectCMD)
             sqlDataAdapter.Fill(objDSEmployees, "Orders")
         Catch objException As Exception
+            Throw
         Finally
             If sqlConnection1.State = ConnectionState.Open Then
                 sqlConnection1.Close()
