@@ -25,17 +25,20 @@ Public Class Form1
 
         ' Create web service
         WS.Show("Connecting to Web Service")
-        Dim EmpSer As New EmployeeServices1.Employee
-        EmpSer.Url = "http://" & mstrServer & "/employeedataservice/getemployeedata.asmx"
+        Try
+            Dim EmpSer As New EmployeeServices1.Employee
+            EmpSer.Url = "http://" & mstrServer & "/employeedataservice/getemployeedata.asmx"
 
-        ' Call Web Service
-        ds = EmpSer.GetEmployees()
+            ' Call Web Service
+            ds = EmpSer.GetEmployees()
 
-        ' Connect the dataset to grid
-        Me.EmployeeGrid.DataSource = ds.Tables(0)
+            ' Connect the dataset to grid
+            Me.EmployeeGrid.DataSource = ds.Tables(0)
 
-        ' Close Status form
-        WS.Close()
+        Finally
+            ' Close Status form, also when the call fails
+            WS.Close()
+        End Try
 
 
     End Sub
@@ -67,6 +70,7 @@ Public Class Form1
 
             ' Modal, so this handler waits until the orders window closes.
             frmOrders.ShowDialog()
+            frmOrders.Dispose()
 
         End If
 
@@ -84,6 +88,7 @@ Public Class Form1
             frmOrders.Tag = EmployeeGrid.Item(EmployeeGrid.CurrentRowIndex, 0)
 
             frmOrders.ShowDialog()
+            frmOrders.Dispose()
 
         End If
 
@@ -113,35 +118,38 @@ Public Class Form1
 
         ' Create web service
         WS.Show("Connecting to Web Service")
-        Dim EmpSer As New EmployeeServices1.Employee
-        ' GetOrders takes a string, so -1 is sent as "-1". The relation added below also creates
-        ' constraints: EmployeeID must be unique in the employee table and every order's
-        ' EmployeeID must exist there, or Relations.Add throws.
-        EmpSer.Url = "http://" & mstrServer & "/employeedataservice/getemployeedata.asmx"
+        Try
+            Dim EmpSer As New EmployeeServices1.Employee
+            ' GetOrders takes a string, so -1 is sent as "-1". The relation added below also creates
+            ' constraints: EmployeeID must be unique in the employee table and every order's
+            ' EmployeeID must exist there, or Relations.Add throws.
+            EmpSer.Url = "http://" & mstrServer & "/employeedataservice/getemployeedata.asmx"
 
-        ' Call Web Service
-        ds = EmpSer.GetEmployees()
+            ' Call Web Service
+            ds = EmpSer.GetEmployees()
 
-        ' get all orders
-        dsOrders = EmpSer.GetOrders(-1)
+            ' get all orders
+            dsOrders = EmpSer.GetOrders(-1)
 
-        ' we'll just retrieve the orders table
-        dtOrders = dsOrders.Tables(0)
+            ' we'll just retrieve the orders table
+            dtOrders = dsOrders.Tables(0)
 
-        ' remove the orders from the dataset returned by Web service
-        dsOrders.Tables.Clear()
+            ' remove the orders from the dataset returned by Web service
+            dsOrders.Tables.Clear()
 
-        ' Copy table to dataset
-        ds.Tables.Add(dtOrders)
+            ' Copy table to dataset
+            ds.Tables.Add(dtOrders)
 
-        ' Create relation that groups orders by employee
-        ds.Relations.Add("Employee_OrderDetails", ds.Tables(0).Columns("EmployeeID"), ds.Tables(1).Columns("EmployeeID"))
+            ' Create relation that groups orders by employee
+            ds.Relations.Add("Employee_OrderDetails", ds.Tables(0).Columns("EmployeeID"), ds.Tables(1).Columns("EmployeeID"))
 
-        ' Connect the dataset to grid
-        Me.EmployeeGrid.DataSource = ds.Tables(0)
+            ' Connect the dataset to grid
+            Me.EmployeeGrid.DataSource = ds.Tables(0)
 
-        ' Close Status form
-        WS.Close()
+        Finally
+            ' Close Status form, also when a call or the relation fails
+            WS.Close()
+        End Try
 
     End Sub
 

@@ -28,19 +28,22 @@ Public Class frmEmployeeOrders
 
         ' Create web service
         WS.Show("Connecting to Web Service")
-        Dim EmpSer As New EmployeeServices1.Employee
-        ' Replaces the proxy's default localhost address with the configured server.
-        EmpSer.Url = "http://" & strServer & "/employeedataservice/getemployeedata.asmx"
+        Try
+            Dim EmpSer As New EmployeeServices1.Employee
+            ' Replaces the proxy's default localhost address with the configured server.
+            EmpSer.Url = "http://" & strServer & "/employeedataservice/getemployeedata.asmx"
 
-        ' Call web service method
-        ' Get the orders for the selected Employee id
-        ds = EmpSer.GetOrders(Me.Tag.ToString)
+            ' Call web service method
+            ' Get the orders for the selected Employee id
+            ds = EmpSer.GetOrders(Me.Tag.ToString)
 
-        ' Connect the resulting dataset to the grid
-        grdOrders.DataSource = ds.Tables(0)
+            ' Connect the resulting dataset to the grid
+            grdOrders.DataSource = ds.Tables(0)
 
-        ' Close status form
-        WS.Close()
+        Finally
+            ' Close status form, also when the call fails
+            WS.Close()
+        End Try
 
     End Sub
 
