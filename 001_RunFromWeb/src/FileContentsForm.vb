@@ -12,6 +12,7 @@ Public Class FileContentsForm
         ' If the path is missing or unreadable this throws before the form appears.
         sr = New IO.StreamReader(IO.File.OpenRead(pathToFile))
         s = sr.ReadToEnd
+        sr.Close()
         Me.Text = Me.Text & " " & pathToFile
         Me.lblFileContents.Text = s
 

@@ -35,9 +35,10 @@ Public Class Form1
             Dim dr As DialogResult = ofd.ShowDialog()
             ' Cancel skips reading, and any open or read error only shows its message.
             If dr = DialogResult.OK Then
-                Dim sr As System.IO.StreamReader = _
+                Using sr As System.IO.StreamReader = _
                     New System.IO.StreamReader(ofd.OpenFile)
-                MessageBox.Show(sr.ReadToEnd)
+                    MessageBox.Show(sr.ReadToEnd)
+                End Using
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
