@@ -33,16 +33,18 @@ Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs
         'get the employee DataSet back from the Web Service
         dsData = x.GetEmployees
 
-        'Save the DataSet in Cache for later use
-        Cache.Insert("DataSet", dsData)
+        'Save the DataSet in Cache for later use; postbacks read it back, so memory pressure may not remove it
+        '(removed first, as Mono's Cache fails to replace a NotRemovable item in place)
+        Cache.Remove("DataSet")
+        Cache.Insert("DataSet", dsData, Nothing, Caching.Cache.NoAbsoluteExpiration, Caching.Cache.NoSlidingExpiration, Caching.CacheItemPriority.NotRemovable, Nothing)
         Cache.Insert("EmpId", 0)
 
         ' This is a row position, not an employee ID; the buttons keep it between 0 and row count
         ' minus 1.
         Session("Index") = 0
 
-        ' Shows the first row; an empty table makes Rows(0) throw.
-        UpdateData(0)
+        ' Shows the first row, if any; with no employees the form stays empty.
+        If dsData.Tables(0).Rows.Count > 0 Then UpdateData(0)
 
     End If
 
