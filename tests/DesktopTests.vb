@@ -17,7 +17,7 @@ Public Class DesktopTests
         Dim form As New RunFromWeb.Form1
         Dim message As String = Nothing
         Using box As Timer = WhenShown("MessageBoxForm", Sub(f)
-                                                             message = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                                             message = MessageText(f)
                                                              f.Close()
                                                          End Sub),
               dialog As Timer = WhenShown("DialogForm", Sub(f)
@@ -59,6 +59,25 @@ Public Class DesktopTests
         ' Loaded from the bytes the server sent, not from the file beside this test.
         Assert.Equal("", grid.GetType().Assembly.Location)
         Assert.True(grid.IsDisposed)
+    End Sub
+
+    <Fact> Public Sub DeployedAppRunsNoOtherProgramThanTheEmployeeGridItWasBuiltWith()
+        ReadTestsConfig()
+        Dim served As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "004_EmployeeDataService", "src", "EmployeeGrid.exe")
+        Dim built() As Byte = IO.File.ReadAllBytes(served)
+        Dim message As String = Nothing
+        IO.File.Copy(GetType(OrderGrid.Form1).Assembly.Location, served, True)
+        Try
+            Using box As Timer = WhenShown("MessageBoxForm", Sub(f)
+                                                                 message = MessageText(f)
+                                                                 f.Close()
+                                                             End Sub)
+                GetType(DeployedApp.StatusWindow).Assembly.EntryPoint.Invoke(Nothing, Nothing)
+            End Using
+        Finally
+            IO.File.WriteAllBytes(served, built)
+        End Try
+        Assert.Contains("System.Security.SecurityException", message)
     End Sub
 
     ' OrderGrid's window, opened while page shows WebForm1's first employee.
