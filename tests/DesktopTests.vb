@@ -16,10 +16,7 @@ Public Class DesktopTests
     Private Shared Function ReadBootIni(ByVal file As String) As String
         Dim form As New RunFromWeb.Form1
         Dim message As String = Nothing
-        Using box As Timer = WhenShown("MessageBoxForm", Sub(f)
-                                                             message = MessageText(f)
-                                                             f.Close()
-                                                         End Sub),
+        Using box As Timer = WhenMessageShown(Sub(text) message = text),
               dialog As Timer = WhenShown("DialogForm", Sub(f)
                                                             Dim all As IEnumerable(Of Control) = Descendants(f)
                                                             all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = If(file, "")
@@ -68,10 +65,7 @@ Public Class DesktopTests
         Dim message As String = Nothing
         IO.File.Copy(GetType(OrderGrid.Form1).Assembly.Location, served, True)
         Try
-            Using box As Timer = WhenShown("MessageBoxForm", Sub(f)
-                                                                 message = MessageText(f)
-                                                                 f.Close()
-                                                             End Sub)
+            Using box As Timer = WhenMessageShown(Sub(text) message = text)
                 GetType(DeployedApp.StatusWindow).Assembly.EntryPoint.Invoke(Nothing, Nothing)
             End Using
         Finally

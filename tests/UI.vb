@@ -32,9 +32,12 @@ Module UI
         GetType(Configuration.ConfigurationManager).GetMethod("ChangeConfigurationSystem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, New Object() {client})
     End Sub
 
-    ' The text that Mono's message box form f shows.
-    Function MessageText(ByVal f As Form) As String
-        Return CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+    ' Like WhenShown for the next message box: hands its text to shown, then closes it.
+    Function WhenMessageShown(ByVal shown As Action(Of String)) As Timer
+        Return WhenShown("MessageBoxForm", Sub(f)
+                                               shown(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                               f.Close()
+                                           End Sub)
     End Function
 
     Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
