@@ -25,8 +25,6 @@ Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs
     ' position from Session.
     If Not IsPostBack Then
         Dim dsData As New Data.DataSet
-        Dim dsLocal As New Data.DataSet
-        Dim dtLocal As New Data.DataTable
 
         Dim x As New EmployeeDataService.Employee
 
@@ -51,7 +49,7 @@ Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs
 End Sub
     'To be called when the Next and Previous buttons are clicked
     'just to make the code simpler
-    Private Sub UpdateData(ByVal strEmpId)
+    Private Sub UpdateData(ByVal strEmpIndex)
         Dim dsData As New Data.DataSet
 
         'get the employee DataSet from Cache
@@ -60,15 +58,15 @@ End Sub
         'Use the Index of the current Employee to locate the data
         'in the DataSet
 
-        txtEmpId.Text = dsData.Tables(0).Rows(strEmpId).ItemArray(0)
+        txtEmpId.Text = dsData.Tables(0).Rows(strEmpIndex).ItemArray(0)
         'update Cache with ID of current Employee
         Cache.Insert("EmpId", txtEmpId.Text)
 
         ' Columns run ID, last name, first name, title, hire date, so first name is column 2.
-        txtFirstName.Text = dsData.Tables(0).Rows(strEmpId).ItemArray(2)
-        txtLastName.Text = dsData.Tables(0).Rows(strEmpId).ItemArray(1)
-        txtTitle.Text = dsData.Tables(0).Rows(strEmpId).ItemArray(3)
-        txtHireDate.Text = dsData.Tables(0).Rows(strEmpId).ItemArray(4)
+        txtFirstName.Text = dsData.Tables(0).Rows(strEmpIndex).ItemArray(2)
+        txtLastName.Text = dsData.Tables(0).Rows(strEmpIndex).ItemArray(1)
+        txtTitle.Text = dsData.Tables(0).Rows(strEmpIndex).ItemArray(3)
+        txtHireDate.Text = dsData.Tables(0).Rows(strEmpIndex).ItemArray(4)
 
     End Sub
     Private Sub cmdNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNext.Click
