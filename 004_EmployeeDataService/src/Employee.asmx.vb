@@ -68,7 +68,7 @@ Public Class Employee
     ''' reaches the caller as any other failure does.
     ''' </summary>
     <WebMethod()> Public Function GetOrders(ByVal strEmpID As String) As DataSet
-        Dim objDSEmployees As New DataSet
+        Dim objDSOrders As New DataSet
         Dim sqlConnection1 As New SqlClient.SqlConnection(SQL_CONNECTION_STRING)
         Dim sqlDataAdapter As SqlClient.SqlDataAdapter
         Try
@@ -90,7 +90,7 @@ Public Class Employee
             ' only when the query names it; "5" becomes 5.0.
             If strEmpID > -1 Then SelectCMD.Parameters.Add("@EmpID", SqlDbType.Float).Value = CDbl(strEmpID)
             sqlDataAdapter = New SqlClient.SqlDataAdapter(SelectCMD)
-            sqlDataAdapter.Fill(objDSEmployees, "Orders")
+            sqlDataAdapter.Fill(objDSOrders, "Orders")
         Catch objException As Exception
             Throw
         Finally
@@ -99,6 +99,6 @@ Public Class Employee
             End If
         End Try
 
-        Return objDSEmployees
+        Return objDSOrders
     End Function
 End Class
