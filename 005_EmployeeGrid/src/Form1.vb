@@ -112,35 +112,35 @@ Public Class Form1
         ' Create new status form
         WS = New frmStatus
         dsOrders = New DataSet
-        ' The orders table must be cleared from its first DataSet before ds.Tables.Add, because a
-        ' DataTable belongs to only one DataSet at a time.
         dtOrders = New DataTable
 
         ' Create web service
         WS.Show("Connecting to Web Service")
         Try
             Dim EmpSer As New EmployeeServices1.Employee
-            ' GetOrders takes a string, so -1 is sent as "-1". The relation added below also creates
-            ' constraints: EmployeeID must be unique in the employee table and every order's
-            ' EmployeeID must exist there, or Relations.Add throws.
             EmpSer.Url = "http://" & mstrServer & "/employeedataservice/getemployeedata.asmx"
 
             ' Call Web Service
             ds = EmpSer.GetEmployees()
 
             ' get all orders
+            ' GetOrders takes a string, so -1 is sent as "-1".
             dsOrders = EmpSer.GetOrders(-1)
 
             ' we'll just retrieve the orders table
             dtOrders = dsOrders.Tables(0)
 
             ' remove the orders from the dataset returned by Web service
+            ' The orders table must be cleared from its first DataSet before ds.Tables.Add, because a
+            ' DataTable belongs to only one DataSet at a time.
             dsOrders.Tables.Clear()
 
             ' Copy table to dataset
             ds.Tables.Add(dtOrders)
 
             ' Create relation that groups orders by employee
+            ' It also creates constraints: EmployeeID must be unique in the employee table and every
+            ' order's EmployeeID must exist there, or Relations.Add throws.
             ds.Relations.Add("Employee_OrderDetails", ds.Tables(0).Columns("EmployeeID"), ds.Tables(1).Columns("EmployeeID"))
 
             ' Connect the dataset to grid
