@@ -18,7 +18,7 @@ Public Class frmEmployeeOrders
         Dim ds As New DataSet
         Dim WS As frmStatus
         Dim Settings As New System.Configuration.AppSettingsReader()
-        Dim strServer As Object
+        Dim strServer As String
 
         ' Create new status form
         WS = New frmStatus
